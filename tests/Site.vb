@@ -1,0 +1,64 @@
+Imports System.IO
+Imports System.Net.Http
+Imports System.Text.RegularExpressions
+Imports System.Web
+Imports System.Web.Hosting
+Imports System.Web.Security
+
+''' <summary>Runs in the site's own AppDomain (ApplicationHost), where FormsAuthentication reads the
+''' site's Web.config.</summary>
+Public Class SiteDomain
+    Inherits MarshalByRefObject
+
+    ''' <summary>A forms cookie made the way Login.rbConferma_Click makes one after a successful check.</summary>
+    Public Function AuthCookie(UserData As String) As String
+        Dim Ticket = New FormsAuthenticationTicket(1, "test", Now, Now.AddHours(24), False, UserData)
+        Return FormsAuthentication.FormsCookieName & "=" & FormsAuthentication.Encrypt(Ticket)
+    End Function
+End Class
+
+''' <summary>The running site (SITE_URL), its folder, and the forms cookie of a signed-in user.</summary>
+Public Class Site
+    Public Shared ReadOnly Url As String = If(Environment.GetEnvironmentVariable("SITE_URL"), "http://127.0.0.1:8080")
+    Public Shared ReadOnly Folder As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "src"))
+
+    Private Shared _Domain As SiteDomain
+
+    Public Shared Function Domain() As SiteDomain
+        If _Domain Is Nothing Then
+            File.Copy(GetType(SiteDomain).Assembly.Location, Path.Combine(Folder, "bin", "MCronoWEB.Tests.dll"), True)
+            _Domain = CType(ApplicationHost.CreateApplicationHost(GetType(SiteDomain), "/", Folder), SiteDomain)
+        End If
+        Return _Domain
+    End Function
+
+    Private Shared ReadOnly Client As New HttpClient(New HttpClientHandler With {.AllowAutoRedirect = False, .UseCookies = False})
+
+    Public Shared Function Send(Method As HttpMethod, Page As String, Cookie As String, Optional Form As IDictionary(Of String, String) = Nothing) As HttpResponseMessage
+        Dim Request = New HttpRequestMessage(Method, Url & "/" & Page)
+        If Cookie IsNot Nothing Then Request.Headers.Add("Cookie", Cookie)
+        If Form IsNot Nothing Then Request.Content = New FormUrlEncodedContent(Form)
+        Return Client.SendAsync(Request).Result
+    End Function
+
+    ''' <summary>The page's HTML after a GET.</summary>
+    Public Shared Function GetPage(Page As String, Optional Cookie As String = Nothing) As String
+        Using r = Send(HttpMethod.Get, Page, Cookie)
+            Return r.EnsureSuccessStatusCode().Content.ReadAsStringAsync().Result
+        End Using
+    End Function
+
+    ''' <summary>Posts the page back as the browser does: its hidden state fields plus Fields.</summary>
+    Public Shared Function PostBack(Page As String, Html As String, Fields As IDictionary(Of String, String), Optional Cookie As String = Nothing) As String
+        Dim Form As New Dictionary(Of String, String)
+        For Each m As Match In Regex.Matches(Html, "name=""(__\w+)""[^>]*value=""([^""]*)""")
+            Form(m.Groups(1).Value) = HttpUtility.HtmlDecode(m.Groups(2).Value)
+        Next
+        For Each f In Fields
+            Form(f.Key) = f.Value
+        Next
+        Using r = Send(HttpMethod.Post, Page, Cookie, Form)
+            Return r.EnsureSuccessStatusCode().Content.ReadAsStringAsync().Result
+        End Using
+    End Function
+End Class
