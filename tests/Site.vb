@@ -4,6 +4,9 @@ Imports System.Text.RegularExpressions
 Imports System.Web
 Imports System.Web.Hosting
 Imports System.Web.Security
+Imports System.Web.UI
+Imports System.Web.UI.HtmlControls
+Imports MySqlConnector
 
 ''' <summary>Runs in the site's own AppDomain (ApplicationHost), where FormsAuthentication reads the
 ''' site's Web.config.</summary>
@@ -15,6 +18,19 @@ Public Class SiteDomain
         Dim Ticket = New FormsAuthenticationTicket(1, "test", Now, Now.AddHours(24), False, UserData)
         Return FormsAuthentication.FormsCookieName & "=" & FormsAuthentication.Encrypt(Ticket)
     End Function
+
+    ''' <summary>The HTML of a page, at ~/Test.aspx, whose Load calls MetodiAccessori.OpenWindows(Me, Url).</summary>
+    Public Function OpenWindowsPage(Url As String) As String
+        Dim Output As New StringWriter
+        Dim Context As New HttpContext(New SimpleWorkerRequest("Test.aspx", "", Output))
+        HttpContext.Current = Context
+        Dim Page As New Page With {.AppRelativeVirtualPath = "~/Test.aspx"}
+        AddHandler Page.Init, Sub() Page.Controls.Add(New HtmlForm)
+        AddHandler Page.Load, Sub() Call New MetodiAccessori().OpenWindows(Page, Url)
+        Page.ProcessRequest(Context)
+        Context.Response.Flush()
+        Return Output.ToString()
+    End Function
 End Class
 
 ''' <summary>The running site (SITE_URL), its folder, and the forms cookie of a signed-in user.</summary>
@@ -23,6 +39,21 @@ Public Class Site
     Public Shared ReadOnly Folder As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "src"))
 
     Private Shared _Domain As SiteDomain
+    Private Shared ReadOnly DataLoaded As New Lazy(Of Boolean)(AddressOf LoadData)
+
+    ''' <summary>Loads the tests' own rows (data.sql) once, as the user that run.sh creates.</summary>
+    Public Shared Sub EnsureData()
+        Dim Loaded = DataLoaded.Value
+    End Sub
+
+    Private Shared Function LoadData() As Boolean
+        Using cn = New MySqlConnection("Server=127.0.0.1;Database=DB__TPPos;User ID=sa;Password=Crono.Pos26"),
+              cmd = New MySqlCommand(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data.sql")), cn)
+            cn.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+        Return True
+    End Function
 
     Public Shared Function Domain() As SiteDomain
         If _Domain Is Nothing Then
