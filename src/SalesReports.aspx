@@ -78,7 +78,7 @@
     <asp:Label ID="Label1" runat="server" Text="Report Vendite" />
     <asp:Label ID="Label3" runat="server" Text="Scegliere un report." />
     <div id="MenuRptPuntiVendita" runat="server">
-      <telerik:RadListBox ID="rlbMenuRptPuntiVendita" runat="server" onchange="chooseReport(this)">
+      <telerik:RadListBox ID="rlbMenuRptPuntiVendita" runat="server" Rows="8" onchange="chooseReport(this)">
         <asp:ListItem Value="RptPuntiVenditaGeneraleAgg" Text="Vendite Punti Vendita" />
         <asp:ListItem Value="RptPuntiVenditaFasceOrarie" Text="Vendite Fasce Orarie" />
         <asp:ListItem Value="RptPuntiVenditaFasceOrarieAgg" Text="Vendite Fasce Orarie (Aggregato)" />

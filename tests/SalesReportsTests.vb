@@ -16,7 +16,7 @@ Public Class SalesReportsTests
     <Fact>
     Public Sub Opens_WithStoreMenu_Messages_AndActiveStores()
         Site.EnsureData()
-        Dim Html = Site.GetPage("SalesReports.aspx", Site.Domain().AuthCookie("1|it"))
+        Dim Html = Site.GetPage("SalesReports.aspx", Site.Domain.Value.AuthCookie("1|it"))
 
         Assert.Equal("MenuRptPuntiVendita", ShownPanel(Html))
         Assert.Contains("name=""hfMsg_FiltroPuntiVenditaWarn"" id=""hfMsg_FiltroPuntiVenditaWarn"" value=""Selezionare almeno un Punto Vendita.""", Html)
@@ -29,7 +29,7 @@ Public Class SalesReportsTests
 
     <Fact>
     Public Sub OpenWindows_RegistersScriptOpeningResolvedUrl()
-        Dim Html = Site.Domain().OpenWindowsPage("~/SalesReports.aspx")
+        Dim Html = Site.Domain.Value.OpenWindowsPage("~/SalesReports.aspx")
         Assert.Contains("<script type = 'text/javascript'> window.open('/SalesReports.aspx');</script>", Html)
     End Sub
 

@@ -38,7 +38,11 @@ Public Class Site
     Public Shared ReadOnly Url As String = If(Environment.GetEnvironmentVariable("SITE_URL"), "http://127.0.0.1:8080")
     Public Shared ReadOnly Folder As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "src"))
 
-    Private Shared _Domain As SiteDomain
+    Public Shared ReadOnly Domain As New Lazy(Of SiteDomain)(
+        Function()
+            File.Copy(GetType(SiteDomain).Assembly.Location, Path.Combine(Folder, "bin", "MCronoWEB.Tests.dll"), True)
+            Return CType(ApplicationHost.CreateApplicationHost(GetType(SiteDomain), "/", Folder), SiteDomain)
+        End Function)
     Private Shared ReadOnly DataLoaded As New Lazy(Of Boolean)(AddressOf LoadData)
 
     ''' <summary>Loads the tests' own rows (data.sql) once, as the user that run.sh creates.</summary>
@@ -53,14 +57,6 @@ Public Class Site
             cmd.ExecuteNonQuery()
         End Using
         Return True
-    End Function
-
-    Public Shared Function Domain() As SiteDomain
-        If _Domain Is Nothing Then
-            File.Copy(GetType(SiteDomain).Assembly.Location, Path.Combine(Folder, "bin", "MCronoWEB.Tests.dll"), True)
-            _Domain = CType(ApplicationHost.CreateApplicationHost(GetType(SiteDomain), "/", Folder), SiteDomain)
-        End If
-        Return _Domain
     End Function
 
     Private Shared ReadOnly Client As New HttpClient(New HttpClientHandler With {.AllowAutoRedirect = False, .UseCookies = False})
