@@ -30,7 +30,9 @@ dotnet build tests -nologo -v q
 
 mkdir -p $RUN
 [ -f $RUN/nginx.pid ] && $SUDO kill "$(cat $RUN/nginx.pid)" 2>/dev/null || true
-pkill -f "fastcgi-mono-server4.*$ROOT/src" || true
+FCGI="fastcgi-mono-server4.*tcp:127.0.0.1:$FCGI_PORT"
+pkill -f "$FCGI" || true
+while pgrep -f "$FCGI" >/dev/null; do sleep 1; done
 cat > $RUN/nginx.conf <<CONF
 pid $RUN/nginx.pid;
 error_log $RUN/nginx.log;

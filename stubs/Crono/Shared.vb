@@ -46,9 +46,6 @@ Namespace [Shared]
     Namespace Logs
         Public Class Log
             Public Enum LevelType
-                Debug
-                Info
-                Warn
                 [Error]
                 Fatal
             End Enum

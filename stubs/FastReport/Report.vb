@@ -23,6 +23,7 @@ End Class
 
 Public Class Report
     Private Xml As XElement
+    Private Source As XElement
 
     Public Property Dictionary As New ReportDictionary
     Public Property PrintSettings As New PrintSettings
@@ -33,9 +34,11 @@ Public Class Report
         Dictionary = New ReportDictionary
         PrintSettings = New PrintSettings
         Dim Dict = Xml.Element("Dictionary")
-        For Each c In Dict.Elements().Where(Function(x) x.Name.LocalName.EndsWith("DataConnection"))
+        Dim Connections = Dict.Elements().Where(Function(x) x.Name.LocalName.EndsWith("DataConnection")).ToList()
+        For Each c In Connections
             Dictionary.Connections.Add(New DataConnection With {.ConnectionString = CStr(c.Attribute("ConnectionString"))})
         Next
+        Source = Connections(0).Element("TableDataSource")
         For Each p In Dict.Elements("Parameter")
             Dictionary.Parameters.Add(CStr(p.Attribute("Name")), Nothing)
         Next
@@ -50,8 +53,6 @@ Public Class Report
     ''' parameters, and writes the title band and one row per data row.</summary>
     Friend Sub Render(writer As TextWriter)
         If Xml Is Nothing Then Return
-        Dim Conn = Xml.Element("Dictionary").Elements().First(Function(x) x.Name.LocalName.EndsWith("DataConnection"))
-        Dim Source = Conn.Element("TableDataSource")
         Dim Rows As New DataTable
         Using cn = New MySqlConnection(Dictionary.Connections(0).ConnectionString), cmd = New MySqlCommand(CStr(Source.Attribute("SelectCommand")), cn)
             For Each p In Source.Elements("CommandParameter")
