@@ -45,7 +45,7 @@ Public Class ReportsTests
     Public Sub Report_ShowsFiguresOfCheckedStoresAndDates(ReportID As String, Expected As String)
         Dim Html = RunReport(ReportID)
 
-        Assert.Contains("<div id=""PanelShowReport"" style=""Display:block;"">", Html)
+        Assert.Equal("PanelShowReport", SalesReportsTests.ShownPanel(Html))
         Dim Report = Regex.Match(Html, "<div class=""frReport"">.*?</table></div>", RegexOptions.Singleline).Value
         Dim Rows = Regex.Matches(Report, "<tr>(.*?)</tr>").Cast(Of Match)().
             Select(Function(r) String.Join("|", Regex.Matches(r.Groups(1).Value, "<td>(.*?)</td>").Cast(Of Match)().Select(Function(c) c.Groups(1).Value)))
@@ -56,8 +56,7 @@ Public Class ReportsTests
     Public Sub UnknownReport_LoadsNothing_AndLeavesPanels()
         Dim Html = RunReport("RptSconosciuto")
 
-        Assert.Contains("<div id=""MenuRptPuntiVendita"" style=""Display:block;"">", Html)
-        Assert.Contains("<div id=""PanelShowReport"" style=""Display:none;"">", Html)
+        Assert.Equal("MenuRptPuntiVendita", SalesReportsTests.ShownPanel(Html))
         Assert.DoesNotContain("frReport", Html)
     End Sub
 

@@ -7,7 +7,7 @@ Public Class SalesReportsTests
         "FiltroPuntiVendita", "FiltroIntervalloDate", "FiltroDoppioIntervalloDate", "PanelShowReport"}
 
     ''' <summary>The panel whose style says Display:block; every other one must say none.</summary>
-    Private Shared Function ShownPanel(Html As String) As String
+    Friend Shared Function ShownPanel(Html As String) As String
         Dim Shown = Panels.Where(Function(p) Html.Contains($"<div id=""{p}"" style=""Display:block;"">")).ToArray()
         Assert.All(Panels.Except(Shown), Sub(p) Assert.Contains($"<div id=""{p}"" style=""Display:none;"">", Html))
         Return Assert.Single(Shown)
