@@ -80,6 +80,8 @@ Public Class Login
             Dim _AuthTicket = New FormsAuthenticationTicket(1, txtUserName.Text.Trim, Now, Now.AddHours(24), False, _UserData)
             Dim _EncEncTicket As String = FormsAuthentication.Encrypt(_AuthTicket)
             Dim _Cookie = New HttpCookie(FormsAuthentication.FormsCookieName, _EncEncTicket)
+            _Cookie.HttpOnly = True
+            _Cookie.Secure = FormsAuthentication.RequireSSL
             Response.Cookies.Add(_Cookie)
             Response.Redirect(FormsAuthentication.GetRedirectUrl(txtUserName.Text.Trim, False), False)
         End If

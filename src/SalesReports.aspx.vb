@@ -318,7 +318,7 @@ Public Class SalesReports
   Private Sub ShowPanel(PanelID As String)
     MenuRptPuntiVendita.Style.Add("Display", If(PanelID.Equals("MenuRptPuntiVendita"), "block", "none"))
     MenuRptRepCassa.Style.Add("Display", If(PanelID.Equals("MenuRptRepCassa"), "block", "none"))
-    MenuRptOperatoriCassa.Style.Add("Display", If(PanelID.Equals("RptOperatoriCassa"), "block", "none"))
+    MenuRptOperatoriCassa.Style.Add("Display", If(PanelID.Equals("MenuRptOperatoriCassa"), "block", "none"))
     MenuRptGrafici.Style.Add("Display", If(PanelID.Equals("MenuRptGrafici"), "block", "none"))
 
     FiltroPuntiVendita.Style.Add("Display", If(PanelID.Equals("FiltroPuntiVendita"), "block", "none"))
