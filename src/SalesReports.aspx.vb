@@ -33,11 +33,10 @@ Public Class SalesReports
       ' Only stores with FLMagEsterno 0 and DataDisattivazione equal to '19000101' are listed.
       ' IDPV must stay in the column list because GetSelIDsPV reads it back from every grid row.
       Dim Filter As String = String.Format("{0} = 0 AND {1} = '19000101'", "FLMagEsterno", "DataDisattivazione")
-      Dim dt = CType(oPuntiVendita, AnagBase).ItemList({"IDPV", "Codice", "Descrizione"}, Filter, "Descrizione", Nothing, Nothing)
 
       ' Only DataSource is set here; the grid binds itself after this event, so calling DataBind
       ' here is not needed.
-      rgFiltroPuntiVendita.DataSource = dt
+      rgFiltroPuntiVendita.DataSource = oPuntiVendita.ItemList({"IDPV", "Codice", "Descrizione"}, Filter, "Descrizione", Nothing, Nothing)
     End Using
   End Sub
 
