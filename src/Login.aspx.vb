@@ -78,8 +78,8 @@ Public Class Login
         If AuthenticateUser() Then
             Dim _UserData As String = _Utente.ID.ToString & "|" & System.Threading.Thread.CurrentThread.CurrentCulture.TwoLetterISOLanguageName
             Dim _AuthTicket = New FormsAuthenticationTicket(1, txtUserName.Text.Trim, Now, Now.AddHours(24), False, _UserData)
-            Dim _EncEncTicket As String = FormsAuthentication.Encrypt(_AuthTicket)
-            Dim _Cookie = New HttpCookie(FormsAuthentication.FormsCookieName, _EncEncTicket)
+            Dim _EncTicket As String = FormsAuthentication.Encrypt(_AuthTicket)
+            Dim _Cookie = New HttpCookie(FormsAuthentication.FormsCookieName, _EncTicket)
             _Cookie.HttpOnly = True
             _Cookie.Secure = FormsAuthentication.RequireSSL
             Response.Cookies.Add(_Cookie)
